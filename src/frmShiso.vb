@@ -55,10 +55,8 @@ Public Class frmShiso
       e.Handled = True      ' キーメッセージを捨てる 
       Dim cc As Control
       cc = Me.ActiveControl
-      ' Disabling the focused control moves focus to the next one, and enabling it again leaves it
-      ' usable, so Enter acts like Tab.
-      cc.Enabled = False
-      cc.Enabled = True
+      ' Enter acts like Tab: focus moves to the next control in tab order.
+      Me.SelectNextControl(cc, True, True, False, True)
     End If
   End Sub
 
@@ -104,11 +102,10 @@ Public Class frmShiso
   Private Sub subTextchange(ByVal sender As Object, ByVal e As System.EventArgs)
     Dim txt As TextBox = CType(sender, TextBox)
     With txt
-      ' A full box advances focus with the same Enabled toggle.
+      ' A full box advances focus to the next control in tab order.
       If .Text.Length = .MaxLength Then
         '他のコントロールにフォーカスを移動
-        .Enabled = False
-        .Enabled = True
+        Me.SelectNextControl(txt, True, True, False, True)
       End If
     End With
   End Sub

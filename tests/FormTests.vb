@@ -26,6 +26,13 @@ Public Class FormTests
     Return Split(text, vbNewLine)
   End Function
 
+  Private Shared Sub RaiseKeyPress(ByVal target As Control, ByVal key As Char, ByRef handled As Boolean)
+    Dim e As New KeyPressEventArgs(key)
+    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+      .Invoke(target, New Object() {e})
+    handled = e.Handled
+  End Sub
+
   <Fact>
   Public Sub SolveListsEachDistinctExpressionOnceWithItsCount()
     Using f As frmShiso = Open()
@@ -109,6 +116,40 @@ Public Class FormTests
     Using f As frmShiso = Open()
       Button(f, "Button3").PerformClick()
       Assert.False(f.Visible)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub AFullBoxMovesTheFocusOn()
+    Using f As frmShiso = Open()
+      Box(f, "txtInp1").Focus()
+      Box(f, "txtInp1").Text = "1"
+      Assert.Same(Box(f, "txtInp2"), f.ActiveControl)
+      Box(f, "txtInp4").Text = "4"
+      Assert.Same(Box(f, "txtInp5"), f.ActiveControl)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub EnterMovesTheFocusOn()
+    Using f As frmShiso = Open()
+      Box(f, "txtInp2").Focus()
+      Dim handled As Boolean
+      RaiseKeyPress(f, ChrW(Keys.Enter), handled)
+      Assert.Same(Box(f, "txtInp3"), f.ActiveControl)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub InputBoxesTakeDigitsOnly()
+    Using f As frmShiso = Open()
+      Dim handled As Boolean
+      RaiseKeyPress(Box(f, "txtInp1"), "a"c, handled)
+      Assert.True(handled)
+      RaiseKeyPress(Box(f, "txtInp1"), "7"c, handled)
+      Assert.False(handled)
+      RaiseKeyPress(Box(f, "txtOut1"), "a"c, handled)
+      Assert.False(handled)
     End Using
   End Sub
 End Class
