@@ -26,12 +26,13 @@ Public Class FormTests
     Return Split(text, vbNewLine)
   End Function
 
-  Private Shared Sub RaiseKeyPress(ByVal target As Control, ByVal key As Char, ByRef handled As Boolean)
+  ' Raises a key through the control's own OnKeyPress and tells whether a handler refused it.
+  Private Shared Function RaiseKeyPress(ByVal target As Control, ByVal key As Char) As Boolean
     Dim e As New KeyPressEventArgs(key)
     GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
       .Invoke(target, New Object() {e})
-    handled = e.Handled
-  End Sub
+    Return e.Handled
+  End Function
 
   <Fact>
   Public Sub SolveListsEachDistinctExpressionOnceWithItsCount()
@@ -134,8 +135,7 @@ Public Class FormTests
   Public Sub EnterMovesTheFocusOn()
     Using f As frmShiso = Open()
       Box(f, "txtInp2").Focus()
-      Dim handled As Boolean
-      RaiseKeyPress(f, ChrW(Keys.Enter), handled)
+      RaiseKeyPress(f, ChrW(Keys.Enter))
       Assert.Same(Box(f, "txtInp3"), f.ActiveControl)
     End Using
   End Sub
@@ -143,13 +143,9 @@ Public Class FormTests
   <Fact>
   Public Sub InputBoxesTakeDigitsOnly()
     Using f As frmShiso = Open()
-      Dim handled As Boolean
-      RaiseKeyPress(Box(f, "txtInp1"), "a"c, handled)
-      Assert.True(handled)
-      RaiseKeyPress(Box(f, "txtInp1"), "7"c, handled)
-      Assert.False(handled)
-      RaiseKeyPress(Box(f, "txtOut1"), "a"c, handled)
-      Assert.False(handled)
+      Assert.True(RaiseKeyPress(Box(f, "txtInp1"), "a"c))
+      Assert.False(RaiseKeyPress(Box(f, "txtInp1"), "7"c))
+      Assert.False(RaiseKeyPress(Box(f, "txtOut1"), "a"c))
     End Using
   End Sub
 End Class
