@@ -298,12 +298,14 @@ Public Class frmShiso
     End Select
     ' 計算式の式が存在している時だけ処理
     Try
-      ' Only a literal "/0" is screened out here. Any other Eval or Decimal.Parse failure, such as
-      ' a result printed as Infinity or NaN, lands in the Catch and that expression is dropped
-      ' without notice.
+      ' A literal "/0" is screened out here, and a bracketed divisor goes through nz, which throws
+      ' when it is zero. Any other Eval or CDec failure, such as a result of Infinity or NaN, lands
+      ' in the Catch and that expression is dropped without notice.
       If InStr(Shiki, "/0") <= 0 Then
-        ' Eval（文字式計算） str=>Dec
-        If h = Decimal.Parse(Microsoft.JScript.Eval.JScriptEvaluate(Shiki, _ve).ToString) Then
+        ' Eval（文字式計算） str=>Dec. Rounding to 10 places drops the floating-point error of steps
+        ' such as 9/7, which would otherwise keep an exact solution off the target.
+        If h = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate( _
+            "function nz(x){if(x==0)throw 0;return x}" & Shiki.Replace("/(", "/nz("), _ve)), 10) Then
         ' 複数のところでCheck
           If Sr9 <> 0 Then
             Dim i As Int32

@@ -50,6 +50,9 @@ Public Class FormTests
   Public Sub SolveFindsATargetReachedThroughAFraction()
     Using f As frmShiso = Open()
       Assert.Contains("8/(3-(8/3))", Solve(f, "3", "3", "8", "8", "24"))
+      Button(f, "Button2").PerformClick()
+      ' 9/(9/7) comes out a hair under 7 in floating point.
+      Assert.Contains("9/(9/7)-6", Solve(f, "6", "7", "9", "9", "1"))
     End Using
   End Sub
 
@@ -68,6 +71,9 @@ Public Class FormTests
       Assert.Contains("0+1*1*2", lines)
       Assert.DoesNotContain(lines, Function(l) l.Contains("/(1-1)"))
       Assert.Equal(lines.Length & "通り", Box(f, "txtOut2").Text)
+      Button(f, "Button2").PerformClick()
+      ' 9/(9/0) is 9/Infinity, which is 0 in floating point.
+      Assert.DoesNotContain("9/(9/(7-7))", Solve(f, "7", "7", "9", "9", "0"))
     End Using
   End Sub
 
