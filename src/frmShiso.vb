@@ -120,19 +120,19 @@ Public Class frmShiso
   ' ***main計算処理各取り出し部+++++++++++++++++++++++++++++++++++++++++++++++++
   Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
     ' 最初に引数の値が入力されているかをCheck
-    If txtInp1.Text.Length = 0 Then
+    If Not IsNumeric(txtInp1.Text) Then
       MsgBox("１" & CNS_MSG1 & CNS_MSG2)
       Exit Sub
-    ElseIf txtInp2.Text.Length = 0 Then
+    ElseIf Not IsNumeric(txtInp2.Text) Then
       MsgBox("２" & CNS_MSG1 & CNS_MSG2)
       Exit Sub
-    ElseIf txtInp3.Text.Length = 0 Then
+    ElseIf Not IsNumeric(txtInp3.Text) Then
       MsgBox("３" & CNS_MSG1 & CNS_MSG2)
       Exit Sub
-    ElseIf txtInp4.Text.Length = 0 Then
+    ElseIf Not IsNumeric(txtInp4.Text) Then
       MsgBox("４" & CNS_MSG1 & CNS_MSG2)
       Exit Sub
-    ElseIf txtInp5.Text.Length = 0 Then
+    ElseIf Not IsNumeric(txtInp5.Text) Then
       MsgBox("答えとなる" & CNS_MSG2)
       Exit Sub
     End If
