@@ -88,6 +88,8 @@ Public Class frmShiso
     p(1) = "-"
     p(2) = "*"
     p(3) = "/"
+    ' Jyu_CK sends each bracketed divisor through nz, which throws when it is zero.
+    Microsoft.JScript.Eval.JScriptEvaluate("function nz(x){if(x==0)throw 0;return x}", _ve)
   End Sub 'Form1_Load
 
   Private Sub subEnter(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -298,14 +300,13 @@ Public Class frmShiso
     End Select
     ' 計算式の式が存在している時だけ処理
     Try
-      ' A literal "/0" is screened out here, and a bracketed divisor goes through nz, which throws
-      ' when it is zero. Any other Eval or CDec failure, such as a result of Infinity or NaN, lands
-      ' in the Catch and that expression is dropped without notice.
+      ' A literal "/0" is screened out here, and a bracketed divisor goes through nz (Form1_Load),
+      ' which throws when it is zero. Any other Eval or CDec failure, such as a result of Infinity
+      ' or NaN, lands in the Catch and that expression is dropped without notice.
       If InStr(Shiki, "/0") <= 0 Then
         ' Eval（文字式計算） str=>Dec. Rounding to 10 places drops the floating-point error of steps
         ' such as 9/7, which would otherwise keep an exact solution off the target.
-        If h = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate( _
-            "function nz(x){if(x==0)throw 0;return x}" & Shiki.Replace("/(", "/nz("), _ve)), 10) Then
+        If h = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate(Shiki.Replace("/(", "/nz("), _ve)), 10) Then
         ' 複数のところでCheck
           If Sr9 <> 0 Then
             Dim i As Int32
