@@ -16,9 +16,9 @@ Public Class frmShiso
   '---------------------------------------------------------
   ' 変数 
     ' 式中の動的合成メッセージ
-    Private Sr9 As Int32     ' 式中のMsg
+    Private SolutionCount As Int32     ' 式中のMsg
     ' 結果 
-    Private SrX() As String
+    Private Solutions() As String
     ' 式Array
     Private _ve As VsaEngine = VsaEngine.CreateEngine()  ' Jscriptを使用
     Private p(3) As String
@@ -83,7 +83,7 @@ Public Class frmShiso
     Next ctl
 
     ' クラス変数Int
-    Sr9 = 0
+    SolutionCount = 0
     p(0) = "+"
     p(1) = "-"
     p(2) = "*"
@@ -175,17 +175,17 @@ Public Class frmShiso
     Loop While i < 93
     '
     Dim ret As String
-    If Sr9 <> 0 Then
-      ret = Sr9 & "通り"
+    If SolutionCount <> 0 Then
+      ret = SolutionCount & "通り"
     Else
       ret = "解なし"
     End If
 
-    ' SrX stays Nothing when no expression matched.
-    If SrX Is Nothing Then
+    ' Solutions stays Nothing when no expression matched.
+    If Solutions Is Nothing Then
       Me.txtOut1.Text = ""
     Else
-      Me.txtOut1.Text = Join(SrX, vbNewLine)
+      Me.txtOut1.Text = Join(Solutions, vbNewLine)
     End If
     Me.txtOut2.Text = ret
     ' Stays disabled until Button2 clears the state.
@@ -212,8 +212,8 @@ Public Class frmShiso
     Button2.Enabled = True
     Button3.Enabled = True
     ' クラス変数Int
-    Sr9 = 0
-    SrX = Nothing
+    SolutionCount = 0
+    Solutions = Nothing
   End Sub
 
   Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
@@ -308,18 +308,18 @@ Public Class frmShiso
         ' such as 9/7, which would otherwise keep an exact solution off the target.
         If h = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate(Shiki.Replace("/(", "/nz("), _ve)), 10) Then
         ' 複数のところでCheck
-          If Sr9 <> 0 Then
+          If SolutionCount <> 0 Then
             Dim i As Int32
-            For i = 0 To Sr9 - 1
-              If SrX(i) = Shiki Then
+            For i = 0 To SolutionCount - 1
+              If Solutions(i) = Shiki Then
                 GoTo lblEnd
               End If
             Next i
           End If
-          ' The array grows by one per new match, so Sr9 always equals its length.
-          ReDim Preserve SrX(Sr9)
-          SrX(Sr9) = Shiki
-          Sr9 = Sr9 + 1
+          ' The array grows by one per new match, so SolutionCount always equals its length.
+          ReDim Preserve Solutions(SolutionCount)
+          Solutions(SolutionCount) = Shiki
+          SolutionCount = SolutionCount + 1
         End If
       End If
     Catch ex As Exception
