@@ -23,13 +23,13 @@ Public Class frmShiso
     Private _ve As VsaEngine = VsaEngine.CreateEngine()  ' Jscriptを使用
     Private p(3) As String
     ' 入力値Array
-    Private z(3) As Int32
+    Private Digits(3) As Int32
   '---------------------------------------------------------
   ' 変数(クラス変数の為、Byval制御が必要！！)
     ' 数式文字用
     Private Shiki As String
     ' 格納数字
-    Private h As Decimal
+    Private Target As Decimal
   '===========================================================
     ' 作成した計算式の正誤及び、各数字の順番
     Private a As Int32
@@ -139,11 +139,11 @@ Public Class frmShiso
       Exit Sub
     End If
     ' 各内容を取り出す
-    z(0) = txtInp1.Text
-    z(1) = txtInp2.Text
-    z(2) = txtInp3.Text
-    z(3) = txtInp4.Text
-    h = txtInp5.Text
+    Digits(0) = txtInp1.Text
+    Digits(1) = txtInp2.Text
+    Digits(2) = txtInp3.Text
+    Digits(3) = txtInp4.Text
+    Target = txtInp5.Text
 
     ' 例えば 1,2,3,4の数字順が123412431324134214231432 以降のそれぞれの数字は無くても同じ為、Count-=4
     ' 後、他の例 2,3,1,4の順が存在し1,231,432だけで答えが有った場合、後のはすでに名称と計算されている為
@@ -151,10 +151,10 @@ Public Class frmShiso
     i = 0
     Do
       ' 順番内容をカスタマイズ
-      a = z(CInt(CNS_JYUNBAN.Substring(i + 0, 1)) - 1) ' 1
-      b = z(CInt(CNS_JYUNBAN.Substring(i + 1, 1)) - 1) ' 2 
-      c = z(CInt(CNS_JYUNBAN.Substring(i + 2, 1)) - 1) ' 3
-      d = z(CInt(CNS_JYUNBAN.Substring(i + 3, 1)) - 1) ' 4
+      a = Digits(CInt(CNS_JYUNBAN.Substring(i + 0, 1)) - 1) ' 1
+      b = Digits(CInt(CNS_JYUNBAN.Substring(i + 1, 1)) - 1) ' 2 
+      c = Digits(CInt(CNS_JYUNBAN.Substring(i + 2, 1)) - 1) ' 3
+      d = Digits(CInt(CNS_JYUNBAN.Substring(i + 3, 1)) - 1) ' 4
       ' 符号内容を取り出す
       Dim j As Int32
       Dim k As Int32
@@ -306,7 +306,7 @@ Public Class frmShiso
       If InStr(Shiki, "/0") <= 0 Then
         ' Eval（文字式計算） str=>Dec. Rounding to 10 places drops the floating-point error of steps
         ' such as 9/7, which would otherwise keep an exact solution off the target.
-        If h = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate(Shiki.Replace("/(", "/nz("), _ve)), 10) Then
+        If Target = Math.Round(CDec(Microsoft.JScript.Eval.JScriptEvaluate(Shiki.Replace("/(", "/nz("), _ve)), 10) Then
         ' 複数のところでCheck
           If SolutionCount <> 0 Then
             Dim i As Int32
