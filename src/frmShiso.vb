@@ -74,7 +74,7 @@ Public Class frmShiso
             Continue For ' TextBox制御を回避する
           End If
           AddHandler txt.Enter, AddressOf subEnter
-          AddHandler txt.KeyPress, AddressOf subKeyPless
+          AddHandler txt.KeyPress, AddressOf subKeyPress
           AddHandler txt.TextChanged, AddressOf subTextchange
         Case "Button"
           Dim but As Button = CType(ctl, Button)
@@ -112,7 +112,7 @@ Public Class frmShiso
     End With
   End Sub
 
-  Private Sub subKeyPless(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+  Private Sub subKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
     If Char.IsDigit(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False Then
       ' 数字以外は、入力を受付けない
       e.Handled = True
