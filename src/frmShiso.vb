@@ -53,10 +53,8 @@ Public Class frmShiso
       '他のコントロールにフォーカスを移動
       ' 次のControlへ移す
       e.Handled = True      ' キーメッセージを捨てる 
-      Dim cc As Control
-      cc = Me.ActiveControl
       ' Enter acts like Tab: focus moves to the next control in tab order.
-      Me.SelectNextControl(cc, True, True, False, True)
+      Me.SelectNextControl(Me.ActiveControl, True, True, False, True)
     End If
   End Sub
 
@@ -199,8 +197,7 @@ Public Class frmShiso
     For Each ctl In Me.Controls
       Select Case TypeName(ctl)
         Case "TextBox"
-          Dim txt As TextBox = CType(ctl, TextBox)
-          txt.Text = Nothing
+          ctl.Text = Nothing
       End Select
     Next ctl
     ' 最初から性格のcontrolを使用
